@@ -75,8 +75,8 @@ Public Class frmMain
     Private Declare Auto Function FindWindowEx Lib "USER32.DLL" _
     (ByVal hParent As IntPtr, _
     ByVal hChildAfter As IntPtr, _
-    ByVal lpClassName As String, _
-    ByVal lpWindowName As String) As IntPtr
+    <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpClassName As String, _
+    <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpWindowName As String) As IntPtr
     Private Declare Auto Function SetParent Lib "USER32.DLL" _
         (ByVal hWndChild As IntPtr, ByVal hWndNewParent As IntPtr) As IntPtr
 
