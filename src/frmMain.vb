@@ -735,14 +735,14 @@ Public Class frmMain
     'ヘルプ表示
     Private Sub mniHelp_Click(sender As Object, e As EventArgs) _
         Handles mniHelp.Click
-        System.Diagnostics.Process.Start(
+        OpenByDesktop(
             Application.StartupPath & "\MovieSticker2.chm")
     End Sub
 
     'Web表示
     Private Sub mniWeb_Click(sender As Object, e As EventArgs) _
         Handles mniWeb.Click
-        System.Diagnostics.Process.Start(C_AuthorWeb)
+        OpenByDesktop(C_AuthorWeb)
     End Sub
 
     'バージョン表示
@@ -1117,6 +1117,16 @@ Public Class frmMain
         End If
 
     End Function
+
+    'デスクトップの既定のアプリで開く
+    'Mono のシェル実行は xdg-open に渡さないので、Windows 以外では直接渡す
+    Private Sub OpenByDesktop(Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
+        Else
+            System.Diagnostics.Process.Start(Target)
+        End If
+    End Sub
 
     'ムービー番号取得
     Private Function GetMovieIndex() As Integer

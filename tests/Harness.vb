@@ -62,6 +62,8 @@ Public MustInherit Class PlayerTest
 
     Private Shared Function StartUIThread() As Thread
         Dim T As New Thread(Sub()
+                                'メッセージループの中の例外はダイアログにせず、テストの失敗にする
+                                AddHandler Application.ThreadException, Sub(s, e) DialogError = ExceptionDispatchInfo.Capture(e.Exception)
                                 For Each A In Work.GetConsumingEnumerable()
                                     A()
                                 Next
@@ -94,6 +96,7 @@ Public MustInherit Class PlayerTest
         OnUI(Sub()
                  Dim F As frmMain = Forms.frmMain
                  Dim Err As ExceptionDispatchInfo = Nothing
+                 DialogError = Nothing
                  AddHandler F.Shown, Sub()
                                          Later(Sub()
                                                    Try
@@ -108,6 +111,7 @@ Public MustInherit Class PlayerTest
                  Forms.frmListEdit = Nothing
                  Forms.frmOption = Nothing
                  Forms.frmVolume = Nothing
+                 If DialogError IsNot Nothing Then DialogError.Throw()
                  If Err IsNot Nothing Then Err.Throw()
              End Sub)
     End Sub
@@ -122,16 +126,25 @@ Public MustInherit Class PlayerTest
         Tmr.Start()
     End Sub
 
-    '次に開くモーダルダイアログを Answer で処理する
-    Protected Shared Sub OnDialog(ByVal Answer As Action(Of Form))
+    'ダイアログの中で失敗したテストの例外
+    Private Shared DialogError As ExceptionDispatchInfo
+
+    '次に開くモーダルダイアログを Answer で処理する。失敗したらダイアログを閉じ、Run がその例外を投げる
+    '(Ready が真になるまで待つ。ダイアログの Shown の中でメッセージが処理されるときに使う)
+    Protected Shared Sub OnDialog(ByVal Answer As Action(Of Form), Optional ByVal Ready As Func(Of Form, Boolean) = Nothing)
         Dim Before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
         Dim Tmr As New System.Windows.Forms.Timer() With {.Interval = 50}
         AddHandler Tmr.Tick, Sub()
                                  Dim Dlg As Form = Application.OpenForms.Cast(Of Form)().
                                      LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Before.Contains(f))
-                                 If Dlg Is Nothing Then Exit Sub
+                                 If Dlg Is Nothing OrElse (Ready IsNot Nothing AndAlso Not Ready(Dlg)) Then Exit Sub
                                  Tmr.Dispose()
-                                 Answer(Dlg)
+                                 Try
+                                     Answer(Dlg)
+                                 Catch ex As Exception
+                                     DialogError = ExceptionDispatchInfo.Capture(ex)
+                                     Dlg.DialogResult = DialogResult.Cancel
+                                 End Try
                              End Sub
         Tmr.Start()
     End Sub
