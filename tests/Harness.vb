@@ -4,7 +4,7 @@ Imports System.Threading
 Imports MovieSticker2
 
 ''' <summary>
-''' 本体をプログラムと同じく My.Application.Run で起動し、メインフォームの Shown の後に
+''' 本体をプログラムと同じく My.Application.Run で起動し、メインフォームの Shown で
 ''' 手順を実行してから終了する。すべて1本の UI スレッドで動かす。
 ''' </summary>
 Public MustInherit Class PlayerTest
@@ -97,15 +97,14 @@ Public MustInherit Class PlayerTest
                  Dim F As frmMain = Forms.frmMain
                  Dim Err As ExceptionDispatchInfo = Nothing
                  DialogError = Nothing
+                 '本体の Shown の後、プレイヤーのイベントが届く前に始める (イベントの処理は手順の待ちの中で動く)
                  AddHandler F.Shown, Sub()
-                                         Later(Sub()
-                                                   Try
-                                                       Script(F)
-                                                   Catch ex As Exception
-                                                       Err = ExceptionDispatchInfo.Capture(ex)
-                                                   End Try
-                                                   If Not F.IsDisposed Then F.Close()
-                                               End Sub)
+                                         Try
+                                             Script(F)
+                                         Catch ex As Exception
+                                             Err = ExceptionDispatchInfo.Capture(ex)
+                                         End Try
+                                         If Not F.IsDisposed Then F.Close()
                                      End Sub
                  MovieSticker2.My.MyProject.Application.Run(Args)
                  Forms.frmListEdit = Nothing
@@ -114,16 +113,6 @@ Public MustInherit Class PlayerTest
                  If DialogError IsNot Nothing Then DialogError.Throw()
                  If Err IsNot Nothing Then Err.Throw()
              End Sub)
-    End Sub
-
-    'メッセージループから Body を一度呼ぶ
-    Protected Shared Sub Later(ByVal Body As Action, Optional ByVal Interval As Integer = 10)
-        Dim Tmr As New System.Windows.Forms.Timer() With {.Interval = Interval}
-        AddHandler Tmr.Tick, Sub()
-                                 Tmr.Dispose()
-                                 Body()
-                             End Sub
-        Tmr.Start()
     End Sub
 
     'ダイアログの中で失敗したテストの例外
