@@ -36,7 +36,12 @@ Public MustInherit Class PlayerTest
 
     Protected Sub New()
         Directory.CreateDirectory(Temp)
-        OnUI(Sub() Settings.Reset())
+        '設定を既定値に戻す (Mono の Reset は保存済みの値を残す)
+        OnUI(Sub()
+                 For Each P As Configuration.SettingsProperty In Settings.Properties
+                     Settings(P.Name) = ComponentModel.TypeDescriptor.GetConverter(P.PropertyType).ConvertFromInvariantString(CStr(P.DefaultValue))
+                 Next
+             End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
