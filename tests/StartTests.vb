@@ -9,6 +9,7 @@ Public Class StartTests
         Settings.Size = New Size(400, 250)
         Settings.Location = New Point(30, 40)
         Settings.ShowTitle = False
+        Settings.WindowColor = Color.Red
         Run(Sub(f)
                 Assert.True(f.Visible)
                 Assert.Equal(FormBorderStyle.None, f.FormBorderStyle)
@@ -16,6 +17,7 @@ Public Class StartTests
                 Assert.Equal(New Point(30, 40), f.Location)
                 Assert.True(f.spcMain.Panel1Collapsed)
                 Assert.False(f.mniTitle.Checked)
+                Assert.Equal(Color.Red.ToArgb(), CType(f.picMain.Image, Bitmap).GetPixel(1, 1).ToArgb())
                 Assert.NotNull(f.ntfMain.Icon)
                 Assert.Same(f.cmsMain, f.ntfMain.ContextMenuStrip)
                 Assert.Same(f.picMessage, f.spcMain.Panel2.Controls(0))
