@@ -1120,8 +1120,10 @@ Public Class frmMain
 
     'デスクトップの既定のアプリで開く
     'Mono のシェル実行は xdg-open に渡さないので、Windows 以外では直接渡す
+    '(パスの区切り "\" はその OS の区切りに直す)
     Private Sub OpenByDesktop(Target As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Target = Target.Replace("\"c, IO.Path.DirectorySeparatorChar)
             System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
         Else
             System.Diagnostics.Process.Start(Target)

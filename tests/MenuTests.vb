@@ -82,7 +82,7 @@ Public Class MenuTests
             End Sub)
     End Sub
 
-    'ジョブ20: ヘルプはヘルプファイルのパスを、Web は作者の URL をデスクトップの opener (xdg-open) に渡す
+    'ジョブ20: ヘルプは exe の隣にあるヘルプファイルのパスを、Web は作者の URL をデスクトップの opener (xdg-open) に渡す
     <Fact>
     Public Sub HelpAndWebGoToTheDesktopOpener()
         Dim Bin As String = Path.Combine(Temp, "bin")
@@ -102,7 +102,9 @@ Public Class MenuTests
             Environment.SetEnvironmentVariable("PATH", OldPath)
         End Try
         Dim Opened As String() = File.ReadAllLines(Log)
-        Assert.Contains(Opened, Function(o) o.EndsWith("MovieSticker2.chm"))
+        'テストでは StartupPath はテストホストのフォルダなので、同じ名前のファイルが exe の隣にあることを見る
+        Assert.Contains(Path.Combine(Application.StartupPath, "MovieSticker2.chm"), Opened)
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "MovieSticker2.chm")))
         Assert.Contains("http://www.author.example", Opened)
     End Sub
 
