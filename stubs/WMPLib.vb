@@ -135,15 +135,18 @@ Namespace WMPLib
     Public Class IWMPPlaylistCollection
 
         Public Function getAll() As IWMPPlaylistArray
-            Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyMusic), "Playlists")
-            Dim Files As String() = If(Directory.Exists(Dir), Directory.GetFiles(Dir), New String() {})
-            Array.Sort(Files)
-            Return New IWMPPlaylistArray(Files.Select(AddressOf IWMPPlaylist.Load))
+            Return New IWMPPlaylistArray(LoadAll())
         End Function
 
         Public Function getByName(ByVal Name As String) As IWMPPlaylistArray
-            Dim All As IWMPPlaylistArray = getAll()
-            Return New IWMPPlaylistArray(Enumerable.Range(0, All.count).Select(Function(i) All.Item(i)).Where(Function(p) p.name = Name))
+            Return New IWMPPlaylistArray(LoadAll().Where(Function(p) p.name = Name))
+        End Function
+
+        Private Shared Function LoadAll() As IEnumerable(Of IWMPPlaylist)
+            Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyMusic), "Playlists")
+            Dim Files As String() = If(Directory.Exists(Dir), Directory.GetFiles(Dir), New String() {})
+            Array.Sort(Files)
+            Return Files.Select(AddressOf IWMPPlaylist.Load)
         End Function
 
     End Class
