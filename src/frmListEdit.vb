@@ -106,7 +106,7 @@ Public Class frmListEdit
                     FileName = IO.Path.GetFileName(FilePath)
                     ret = SaveResult.Successed
                 Else
-                    ret = SaveResult.Canceled
+                    Return SaveResult.Canceled
                 End If
             Else
                 SaveToFile(FilePath)

@@ -110,11 +110,11 @@ Public Class frmMain
 
         '終了時に規定設定値に書き込み
         My.Settings.Size = Me.Size
-        ' Size, location, list type, path and current index are stored on closing. The colours and
-        ' the title flag were already stored when they changed.
+        ' Size, location, list type, path and current index are stored on closing, the list type only
+        ' when a list was opened. The colours and the title flag were already stored when they changed.
         My.Settings.Location = Me.Location
 
-        My.Settings.ListType = PlayMode
+        If PlayMode <> ListType.None Then My.Settings.ListType = PlayMode
         My.Settings.ListPath = ListPath
         My.Settings.MvIndex = MovieIndex
 
@@ -409,6 +409,13 @@ Public Class frmMain
             ' painting, and other events, menu clicks included, can run during the wait.
             Thread.Sleep(50)
             Application.DoEvents()
+            '待つ間に終了したら次の動画へ進まない。この DoEvents が受けてしまった終了の知らせは、
+            '閉じたメインフォームをアプリケーションから外して出し直す
+            If IsDisposed Then
+                My.Application.ApplicationContext.MainForm = Nothing
+                Application.ExitThread()
+                Exit Sub
+            End If
         Next
 
         '次の動画を開く
@@ -937,15 +944,19 @@ Public Class frmMain
 
         'メイン画面背景をフラッシュ
         Dim WBitmap As New Bitmap(Me.Width, Me.Height)
+        Dim OldImage As Image = picMain.Image
         picMain.Image = WBitmap
-        Using WGraph As Graphics = Graphics.FromImage(picMain.Image)
-            WGraph.FillRectangle(New SolidBrush(WndColor),
+        If OldImage IsNot Nothing Then OldImage.Dispose()
+        Using WGraph As Graphics = Graphics.FromImage(picMain.Image), WBrush As New SolidBrush(WndColor)
+            WGraph.FillRectangle(WBrush,
                                  New Rectangle(New Point(0, 0), Me.Size))
         End Using
 
         'タイトル画面背景をフラッシュ
         Dim MvBitmap As New Bitmap(spcMain.Panel2.Width, spcMain.Panel2.Height)
+        OldImage = spcMain.Panel2.BackgroundImage
         spcMain.Panel2.BackgroundImage = MvBitmap
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         Using MvGraph As Graphics = Graphics.FromImage(spcMain.Panel2.BackgroundImage)
             MvGraph.FillRectangle(Brushes.Black,
                                  New Rectangle(New Point(0, 0), Me.Size))
@@ -967,21 +978,25 @@ Public Class frmMain
 
         'タイトルパネルをフラッシュ
         Dim bm As New Bitmap(lblTitle.Width, lblTitle.Height)
+        Dim OldImage As Image = lblTitle.Image
         lblTitle.Image = bm
-        Using g As Graphics = Graphics.FromImage(lblTitle.Image)
-            g.FillRectangle(New SolidBrush(WndColor),
+        If OldImage IsNot Nothing Then OldImage.Dispose()
+        Using g As Graphics = Graphics.FromImage(lblTitle.Image),
+              WBrush As New SolidBrush(WndColor), TBrush As New SolidBrush(TitleColor)
+            g.FillRectangle(WBrush,
                             New Rectangle(New Point(0, 0), lblTitle.Size))
             'タイトル表示
             g.DrawString(TitleStr, lblTitle.Font,
-                         New SolidBrush(TitleColor), New Point(0, 0))
+                         TBrush, New Point(0, 0))
         End Using
 
         '右クリックメニューテキストの書き換え
         If TitleStr.Equals(String.Empty) Then
-            ' NotifyIcon.Text accepts at most 63 characters in this framework.
             ntfMain.Text = "MovieSticker2"
         Else
-            ntfMain.Text = TitleStr & vbCrLf & " -- MovieSticker2"
+            ' NotifyIcon.Text accepts at most 63 characters in this framework, so the title is cut
+            ' to the 44 that leave room for the suffix.
+            ntfMain.Text = Strings.Left(TitleStr, 44) & vbCrLf & " -- MovieSticker2"
         End If
 
     End Sub
@@ -1096,9 +1111,12 @@ Public Class frmMain
         'プロパティのあるフォルダを取得
         Dim objFolder As Shell32.Folder = _
             objShell.NameSpace(IO.Path.GetDirectoryName(Path))
+        'フォルダやファイルがない(ネットワークの動画、消えたファイル)ときは空文字
+        If objFolder Is Nothing Then Return String.Empty
         'プロパティを取得したいファイルを取得
         Dim objFolderItem As Shell32.FolderItem = _
             objFolder.ParseName(IO.Path.GetFileName(Path))
+        If objFolderItem Is Nothing Then Return String.Empty
         Dim id As Integer = -1
         Dim i As Integer
 

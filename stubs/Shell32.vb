@@ -5,7 +5,9 @@ Namespace Shell32
 
     Public Class Shell
 
+        '本物と同じく、ないフォルダは Nothing
         Public Function [NameSpace](ByVal Dir As Object) As Folder
+            If Not Directory.Exists(CStr(Dir)) Then Return Nothing
             Return New Folder(CStr(Dir))
         End Function
 
@@ -20,7 +22,9 @@ Namespace Shell32
             Me.Dir = Dir
         End Sub
 
+        '本物と同じく、ないファイルは Nothing
         Public Function ParseName(ByVal Name As String) As FolderItem
+            If Not File.Exists(Path.Combine(Dir, Name)) Then Return Nothing
             Return New FolderItem(Path.Combine(Dir, Name))
         End Function
 

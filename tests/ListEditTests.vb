@@ -19,13 +19,15 @@ Public Class ListEditTests
         Return e.lsbMovies.Items.Cast(Of DictionaryEntry)().Select(Function(i) CStr(i.Key)).ToArray()
     End Function
 
-    'ジョブ10: 閉じるときに保存を聞き、初めての保存は名前を付けて保存する。開く、新規も使える
+    'ジョブ10: 閉じるときに保存を聞き (保存をキャンセルしたあとも)、初めての保存は名前を付けて保存する。開く、新規も使える
     <Fact>
     Public Sub EditorSavesAsOnCloseAndOpensAndClears()
         Dim List As String = Path.Combine(Temp, "edit.MvSt2Lst")
         Run(Sub(f)
                 EditList(f, Sub(e)
                                 Drop(e, MovieA, MovieB)
+                                Answer(DialogResult.Cancel)
+                                e.btnSave.PerformClick()
                                 Assert.Equal("新規動画リスト(*)", e.Text)
                                 Answer(DialogResult.Yes, Sub() AnswerFile(List))
                                 e.btnClose.PerformClick()

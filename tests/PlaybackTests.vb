@@ -82,10 +82,11 @@ Public Class PlaybackTests
             End Sub, WriteList("n.MvSt2Lst", MovieA))
     End Sub
 
-    'ジョブ18: 開けない動画は名前入りのメッセージを約5秒出してから次へ進む
+    'ジョブ18: 開けない動画は名前入りのメッセージを約5秒出してから次へ進む。その間に終了すると次へ進まずに終わる
     <Fact>
     Public Sub MediaErrorShowsNameForFiveSecondsThenMovesOn()
         Dim Missing As String = Path.Combine(Temp, "missing.mp4")
+        Dim List As String = WriteList("e.MvSt2Lst", Missing, MovieA)
         Run(Sub(f)
                 Dim Shown As New List(Of Date)()
                 Dim Tmr As New System.Windows.Forms.Timer() With {.Interval = 100, .Enabled = True}
@@ -93,7 +94,19 @@ Public Class PlaybackTests
                 WaitUntil(Function() f.wmpMain.URL = MovieA)
                 Tmr.Dispose()
                 Assert.InRange((Shown.Last() - Shown.First()).TotalSeconds, 4, 6)
-            End Sub, WriteList("e.MvSt2Lst", Missing, MovieA))
+            End Sub, List)
+        Run(Sub(f)
+                Dim Tmr As New System.Windows.Forms.Timer() With {.Interval = 100, .Enabled = True}
+                AddHandler Tmr.Tick, Sub()
+                                         If Not Message(f).Contains("「missing」") Then Exit Sub
+                                         Tmr.Dispose()
+                                         f.mniQuit.PerformClick()
+                                     End Sub
+                WaitUntil(Function() f.IsDisposed)
+                Assert.Equal(Missing, f.wmpMain.URL)
+                'この待ちの DoEvents も終了の知らせを受けてしまうので、本体と同じく出し直す
+                Application.ExitThread()
+            End Sub, List)
     End Sub
 
     'ジョブ19: 再生中の動画のタイトル (ファイルのタイトル) をタイトルバーとトレイのヒントに出す。通知がオンなら吹き出しも
@@ -106,12 +119,21 @@ Public Class PlaybackTests
             End Sub, WriteList("t.MvSt2Lst", MovieA))
     End Sub
 
-    'タイトルのないファイルはファイル名を出す
+    'タイトルのないファイルはファイル名を出す。トレイのヒントは63文字まで。ないフォルダやファイルでは空
     <Fact>
     Public Sub NowPlayingFallsBackToFileName()
+        Dim LongName As String = Path.Combine(Temp, New String("x"c, 50) & ".mp4")
+        File.Copy(MovieB, LongName)
         Run(Sub(f)
                 WaitUntil(Function() Title(f) = "b.mp4")
                 Assert.Equal("b.mp4" & vbCrLf & " -- MovieSticker2", f.ntfMain.Text)
+                For Each Missing In {Path.Combine(Temp, "gone", "c.mp4"), Path.Combine(Temp, "c.mp4")}
+                    f.wmpMain.URL = LongName
+                    WaitUntil(Function() Title(f) = Path.GetFileName(LongName))
+                    Assert.Equal(New String("x"c, 44) & vbCrLf & " -- MovieSticker2", f.ntfMain.Text)
+                    f.wmpMain.URL = Missing
+                    WaitUntil(Function() Title(f) = "")
+                Next
             End Sub, WriteList("t.MvSt2Lst", MovieB))
     End Sub
 

@@ -20,8 +20,11 @@ Public Class WindowTests
     Public Sub DraggingBorderResizesWindow()
         Run(Sub(f)
                 f.Bounds = New Rectangle(100, 100, 490, 306)
+                Dim Old As Image() = {f.picMain.Image, f.spcMain.Panel2.BackgroundImage, f.lblTitle.Image}
                 Mouse(f.picMain, "MouseDown", New Point(588, 404))
                 Mouse(f.picMain, "MouseMove", New Point(618, 424))
+                '描き直しで前の画像は捨てる
+                Assert.All(Old, Sub(i) Assert.Throws(Of ArgumentException)(Function() i.Width))
                 Mouse(f.picMain, "MouseUp", New Point(618, 424))
                 Assert.Equal(New Rectangle(100, 100, 520, 326), f.Bounds)
 
