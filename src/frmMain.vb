@@ -1032,7 +1032,9 @@ Public Class frmMain
 
         'メッセージパネルをフラッシュ
         Dim PMessage As New Bitmap(picMessage.Width, picMessage.Height)
+        Dim OldImage As Image = picMessage.Image
         picMessage.Image = PMessage
+        If OldImage IsNot Nothing Then OldImage.Dispose()
 
         Using g As Graphics = Graphics.FromImage(picMessage.Image)
             g.FillRectangle(Brushes.Black, _
@@ -1055,6 +1057,7 @@ Public Class frmMain
             g.DrawString(Message, TmpFont, _
                          Brushes.White, _
                          New Point(msgX, msgY))
+            TmpFont.Dispose()
         End Using
 
         'メッセージパネルを最前面に持ってくる

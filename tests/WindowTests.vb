@@ -20,7 +20,7 @@ Public Class WindowTests
     Public Sub DraggingBorderResizesWindow()
         Run(Sub(f)
                 f.Bounds = New Rectangle(100, 100, 490, 306)
-                Dim Old As Image() = {f.picMain.Image, f.spcMain.Panel2.BackgroundImage, f.lblTitle.Image}
+                Dim Old As Image() = {f.picMain.Image, f.spcMain.Panel2.BackgroundImage, f.lblTitle.Image, f.picMessage.Image}
                 Mouse(f.picMain, "MouseDown", New Point(588, 404))
                 Mouse(f.picMain, "MouseMove", New Point(618, 424))
                 '描き直しで前の画像は捨てる
