@@ -16,10 +16,8 @@ Public Class frmMain
 
     'Sizexxx : ウィンドウ複数サイズ用定数
     ' :最大16:9アスペクト比 4の倍数
+    ' The presets are 16:9 player-area sizes, not window sizes, so 480p gives 852x480.
     Dim Size240p As New Size(426, 240)
-    ''' <summary>
-    ''' The presets are 16:9 player-area sizes, not window sizes, so 480p gives 852x480.
-    ''' </summary>
     Dim Size360p As New Size(640, 360)
     Dim Size480p As New Size(852, 480)
     Dim Size720p As New Size(1280, 720)
@@ -834,15 +832,13 @@ Public Class frmMain
 
         '前回終了時のプレイモードに従った処理
         Select Case My.Settings.ListType
-            ' ListType is read as its stored integer, where 1 and 2 match ListType.XMLFile and
-            ' ListType.WMPPlayList.
-            Case 1
+            Case ListType.XMLFile
                 'XMLの場合
 
                 'OS既定のリピート解除
                 wmpMain.settings.setMode("Loop", False)
 
-            Case 2
+            Case ListType.WMPPlayList
                 'WMPリストの場合
 
                 'OS既定に従いリピート
@@ -892,7 +888,7 @@ Public Class frmMain
             ' caught and shown as a message instead of ending start-up.
             Try
                 Select Case My.Settings.ListType
-                    Case 1
+                    Case ListType.XMLFile
                         'XMLの場合
 
                         'リスト読み込み
@@ -911,7 +907,7 @@ Public Class frmMain
 
                         wmpMain.URL = MvStList(MovieIndex)
                         PlayMode = ListType.XMLFile
-                    Case 2
+                    Case ListType.WMPPlayList
                         'WMPリストの場合
 
                         'リスト読み込み
