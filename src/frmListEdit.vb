@@ -95,7 +95,6 @@ Public Class frmListEdit
     ''' <remarks></remarks>
     Private Function ProcBtnSave() As SaveResult
 
-        Dim ret As SaveResult = SaveResult.Successed
         Try
             ' An empty FileName means the list was never opened or saved, so the user must choose
             ' a path first.
@@ -104,17 +103,15 @@ Public Class frmListEdit
                     SaveToFile(sfdList.FileName)
                     FilePath = sfdList.FileName
                     FileName = IO.Path.GetFileName(FilePath)
-                    ret = SaveResult.Successed
                 Else
                     Return SaveResult.Canceled
                 End If
             Else
                 SaveToFile(FilePath)
-                ret = SaveResult.Successed
             End If
             IsDirty = False
             SetTitle()
-            Return ret
+            Return SaveResult.Successed
 
         Catch ex As Exception
             Return SaveResult.ErrorOccured
